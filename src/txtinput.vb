@@ -16,7 +16,7 @@ Public Class txtinput
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
 
-        Form1.cmdvisualtest.Checked = False
+        mainForm.cmdvisualtest.Checked = False
 
         Me.Close()
 
