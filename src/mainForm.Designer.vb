@@ -22,10 +22,15 @@ Partial Class mainForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
         Me.rdbShutdown = New System.Windows.Forms.RadioButton
         Me.rdbProcess = New System.Windows.Forms.RadioButton
         Me.txtProcess = New System.Windows.Forms.TextBox
         Me.cmdvisualtest = New System.Windows.Forms.CheckBox
+        Me.lblTime = New System.Windows.Forms.Label
+        Me.dtpTime = New System.Windows.Forms.DateTimePicker
+        Me.btnStart = New System.Windows.Forms.Button
+        Me.tmrShutdown = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
         '
         'rdbShutdown
@@ -68,11 +73,45 @@ Partial Class mainForm
         Me.cmdvisualtest.Text = "&Visualizza un messaggio prima dello spegnimento"
         Me.cmdvisualtest.UseVisualStyleBackColor = True
         '
+        'lblTime
+        '
+        Me.lblTime.AutoSize = True
+        Me.lblTime.Location = New System.Drawing.Point(9, 104)
+        Me.lblTime.Name = "lblTime"
+        Me.lblTime.Size = New System.Drawing.Size(41, 13)
+        Me.lblTime.TabIndex = 4
+        Me.lblTime.Text = "Orario:"
+        '
+        'dtpTime
+        '
+        Me.dtpTime.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.dtpTime.Location = New System.Drawing.Point(62, 100)
+        Me.dtpTime.Name = "dtpTime"
+        Me.dtpTime.ShowUpDown = True
+        Me.dtpTime.Size = New System.Drawing.Size(100, 20)
+        Me.dtpTime.TabIndex = 5
+        '
+        'btnStart
+        '
+        Me.btnStart.Location = New System.Drawing.Point(220, 97)
+        Me.btnStart.Name = "btnStart"
+        Me.btnStart.Size = New System.Drawing.Size(100, 26)
+        Me.btnStart.TabIndex = 6
+        Me.btnStart.Text = "&Avvia"
+        Me.btnStart.UseVisualStyleBackColor = True
+        '
+        'tmrShutdown
+        '
+        Me.tmrShutdown.Interval = 1000
+        '
         'mainForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(332, 97)
+        Me.ClientSize = New System.Drawing.Size(332, 140)
+        Me.Controls.Add(Me.btnStart)
+        Me.Controls.Add(Me.dtpTime)
+        Me.Controls.Add(Me.lblTime)
         Me.Controls.Add(Me.cmdvisualtest)
         Me.Controls.Add(Me.txtProcess)
         Me.Controls.Add(Me.rdbProcess)
@@ -90,4 +129,8 @@ Partial Class mainForm
     Friend WithEvents rdbProcess As System.Windows.Forms.RadioButton
     Friend WithEvents txtProcess As System.Windows.Forms.TextBox
     Friend WithEvents cmdvisualtest As System.Windows.Forms.CheckBox
+    Friend WithEvents lblTime As System.Windows.Forms.Label
+    Friend WithEvents dtpTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btnStart As System.Windows.Forms.Button
+    Friend WithEvents tmrShutdown As System.Windows.Forms.Timer
 End Class

@@ -10,9 +10,17 @@ Imports OffTime.My
 Public Class FormsTests
     Implements IDisposable
 
+    Private ReadOnly Log As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".log")
     Private ReadOnly Started As New List(Of Process)
 
+    Shared Sub New()
+        ' stubs/ first on PATH, so that no test can reach the real shutdown command.
+        Dim stubs = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs"))
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
     Public Sub New()
+        Environment.SetEnvironmentVariable("SHUTDOWN_LOG", Log)
         Main.Show()
     End Sub
 
@@ -24,6 +32,7 @@ Public Class FormsTests
             If Not p.HasExited Then p.Kill()
             File.Delete(p.StartInfo.FileName)
         Next
+        File.Delete(Log)
     End Sub
 
     Private ReadOnly Property Main As OffTime.mainForm
@@ -31,6 +40,11 @@ Public Class FormsTests
             Return MyProject.Forms.mainForm
         End Get
     End Property
+
+    ' What the shutdown stand-in has recorded so far.
+    Private Function Logged() As String
+        Return If(File.Exists(Log), File.ReadAllText(Log), "")
+    End Function
 
     ' Starts a process under a name of its own, a copy of sleep, and waits until it runs under that name.
     Private Function StartNamed() As Process
@@ -63,6 +77,17 @@ Public Class FormsTests
         watcher.Start()
         Return watcher
     End Function
+
+    Private Sub PickProcess(name As String)
+        Main.rdbProcess.Checked = True
+        MyProject.Forms.processSelect.lstProcess.SelectedItem = name
+        MyProject.Forms.processSelect.btnSelez.PerformClick()
+    End Sub
+
+    Private Sub StartAt(time As Date)
+        Main.dtpTime.Value = time
+        Main.btnStart.PerformClick()
+    End Sub
 
     <Fact>
     Public Sub ProcessChoice_ShowsTheRunningProcesses_SelezionaHandsThePickToMainForm()
@@ -121,5 +146,49 @@ Public Class FormsTests
         Main.cmdvisualtest.Checked = True
         MyProject.Forms.txtinput.Cancel_Button.PerformClick()
         Assert.False(Main.cmdvisualtest.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub ShutdownChoice_RunsTheShutdownCommandAtTheTime()
+        StartAt(Now.AddSeconds(1))
+        WaitFor(Function() Logged() <> "")
+        Assert.Equal("-s -t 0" & vbLf, Logged())
+    End Sub
+
+    <Fact>
+    Public Sub ProcessChoice_EndsTheChosenProcessOnly()
+        Dim target = StartNamed(), other = StartNamed()
+        PickProcess(target.ProcessName)
+        StartAt(Now.AddSeconds(1))
+        WaitFor(Function() target.HasExited)
+        Assert.True(target.HasExited)
+        Assert.False(other.HasExited)
+        Assert.Equal("", Logged())
+    End Sub
+
+    <Fact>
+    Public Sub MessageChoice_ShowsTheTypedTextBeforeTheAction()
+        Main.cmdvisualtest.Checked = True
+        MyProject.Forms.txtinput.TextBox1.Text = "Buonanotte"
+        MyProject.Forms.txtinput.OK_Button.PerformClick()
+        Dim shown As String = Nothing, loggedThen As String = Nothing
+        Using CloseMessageBoxes(Sub(text)
+                                    shown = text
+                                    loggedThen = Logged()
+                                End Sub)
+            StartAt(Now.AddSeconds(1))
+            WaitFor(Function() Logged() <> "")
+        End Using
+        Assert.Equal("Buonanotte", shown)
+        Assert.Equal("", loggedThen)
+        Assert.Equal("-s -t 0" & vbLf, Logged())
+    End Sub
+
+    <Fact>
+    Public Sub NothingHappensBeforeTheTime_APassedTimeMeansTomorrow()
+        StartAt(Now.AddSeconds(-1))
+        WaitFor(Function() Logged() <> "", 2)
+        Assert.Equal("", Logged())
+        Assert.True(Main.tmrShutdown.Enabled)
     End Sub
 End Class
