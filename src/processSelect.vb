@@ -18,8 +18,10 @@ Public Class processSelect
 
     Private Sub BtnUpgProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUpgProcess.Click
         ' Clear first; updatelist only appends, so a refresh would otherwise list every process
-        ' twice.
+        ' twice. Clearing can blank the chosen name, so it is put back for updatelist to reselect.
+        Dim scelto As String = txtSelectProcess.Text
         lstProcess.Items.Clear()
+        txtSelectProcess.Text = scelto
         updatelist()
     End Sub
 
