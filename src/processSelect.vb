@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 Public Class processSelect
 
-    Private Sub processo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub processSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Focus()
         updatelist()
 
@@ -31,11 +31,11 @@ Public Class processSelect
         Me.Visible = False
     End Sub
 
-    Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcess.DoubleClick
+    Private Sub lstProcess_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcess.DoubleClick
         btnSelez.PerformClick()
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstProcess.SelectedIndexChanged
+    Private Sub lstProcess_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstProcess.SelectedIndexChanged
         txtSelectProcess.Text = lstProcess.SelectedItem
     End Sub
 
@@ -44,7 +44,7 @@ Public Class processSelect
         Me.Visible = False
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSelectProcess.TextChanged
+    Private Sub txtSelectProcess_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSelectProcess.TextChanged
         ' Once any name is chosen, selecting stays enabled; nothing here disables it again.
         If txtSelectProcess.Text <> "" Then
             btnSelez.Enabled = True
